@@ -331,3 +331,17 @@ Public NotInheritable Class alteviaMN1303
     End Sub
 
 End Class
+
+Public NotInheritable Class alteviaMN1301
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.MN
+        mTaxObjName = "Minnesota"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2013")
+        mImplementationDate = DateChange.ChangeDate("1-1-2013")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

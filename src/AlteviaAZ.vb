@@ -1,0 +1,13 @@
+Public NotInheritable Class alteviaAZ1101
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.AZ
+        mTaxObjName = "Arizona"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2011")
+        mImplementationDate = DateChange.ChangeDate("1-1-2011")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

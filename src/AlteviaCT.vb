@@ -1,0 +1,13 @@
+Public NotInheritable Class alteviaCT1301
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.CT
+        mTaxObjName = "Connecticut"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2013")
+        mImplementationDate = DateChange.ChangeDate("1-1-2013")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

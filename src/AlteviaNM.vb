@@ -1,0 +1,27 @@
+Public NotInheritable Class alteviaNM1201
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.NM
+        mTaxObjName = "New Mexico"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2012")
+        mImplementationDate = DateChange.ChangeDate("1-1-2012")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class
+
+Public NotInheritable Class alteviaNM1301
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.NM
+        mTaxObjName = "New Mexico"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2013")
+        mImplementationDate = DateChange.ChangeDate("1-14-2013")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

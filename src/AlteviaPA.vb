@@ -1,0 +1,27 @@
+Public NotInheritable Class alteviaPA1301
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.PA
+        mTaxObjName = "Pennsylvania"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2013")
+        mImplementationDate = DateChange.ChangeDate("1-1-2013")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class
+
+Public NotInheritable Class alteviaPA1302
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.PA
+        mTaxObjName = "Pennsylvania"
+        mEffectiveDate = DateChange.ChangeDate("7-1-2013")
+        mImplementationDate = DateChange.ChangeDate("7-11-2013")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

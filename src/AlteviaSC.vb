@@ -1,0 +1,13 @@
+Public NotInheritable Class alteviaSC0301
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.SC
+        mTaxObjName = "South Carolina"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2003")
+        mImplementationDate = DateChange.ChangeDate("1-1-2003")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class

@@ -1,0 +1,13 @@
+Public NotInheritable Class alteviaSD0701
+    Inherits alteviaTaxObject
+
+    Friend Sub New(ByVal IsDemo As Boolean)
+        mIsDemo = IsDemo
+        mTaxObjId = pbTaxObjId.SD
+        mTaxObjName = "South Dakota"
+        mEffectiveDate = DateChange.ChangeDate("1-1-2007")
+        mImplementationDate = DateChange.ChangeDate("1-1-2007")
+        InitEmpTaxes()
+        InitEmperTaxes()
+    End Sub
+End Class
