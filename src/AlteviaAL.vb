@@ -20,7 +20,7 @@ Public NotInheritable Class alteviaAL1301
         mTaxObjId = pbTaxObjId.AL
         mTaxObjName = "Alabama"
         mEffectiveDate = DateChange.ChangeDate("1-1-2013")
-        mImplementationDate = DateChange.ChangeDate("3-28-2013")
+        mImplementationDate = DateChange.ChangeDate("2-19-2013")
         InitEmpTaxes()
         InitEmperTaxes()
     End Sub

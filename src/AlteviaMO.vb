@@ -20,7 +20,7 @@ Public NotInheritable Class alteviaMO1301
         mTaxObjId = pbTaxObjId.MO
         mTaxObjName = "Missouri"
         mEffectiveDate = DateChange.ChangeDate("1-1-2013")
-        mImplementationDate = DateChange.ChangeDate("2-1-2013")
+        mImplementationDate = DateChange.ChangeDate("1-23-2013")
         InitEmpTaxes()
         InitEmperTaxes()
     End Sub

@@ -275,7 +275,7 @@ Public NotInheritable Class Selector13
                     Return New alteviaNM1201(mDemo)
                 End If
             Case pbTaxObjId.MO
-                If ImpDate < New Date(mCatalogYear, 2, 1) Then
+                If ImpDate < New Date(mCatalogYear, 1, 23) Then
                     Return New alteviaMO1201(mDemo)
                 End If
             Case pbTaxObjId.ID
@@ -285,7 +285,7 @@ Public NotInheritable Class Selector13
                 End If
 
             Case pbTaxObjId.AL
-                If ImpDate < New Date(mCatalogYear, 3, 28) Then
+                If ImpDate < New Date(mCatalogYear, 2, 19) Then
                     Return New alteviaAL0801(mDemo)
                 End If
             Case pbTaxObjId.MN

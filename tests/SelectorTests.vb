@@ -52,6 +52,8 @@ Public Class SelectorTests
     <InlineData(pbTaxObjId.Federal, 1, 5, "alteviaFed1302")>
     <InlineData(pbTaxObjId.Federal, 9, 15, "alteviaFed1303")>
     <InlineData(pbTaxObjId.PA, 7, 15, "alteviaPA1302")>
+    <InlineData(pbTaxObjId.AL, 2, 19, "alteviaAL1301")>
+    <InlineData(pbTaxObjId.MO, 1, 23, "alteviaMO1301")>
     Public Sub ImplementationDateGivesTheReleaseInUse(ByVal ObjId As pbTaxObjId, ByVal Month As Integer, ByVal Day As Integer, ByVal Expected As String)
         Assert.Equal(Expected, New Selector13(False, ObjId).SelectByImplementationDate(ObjId, D(Month, Day)).GetType().Name)
     End Sub
