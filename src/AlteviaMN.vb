@@ -40,7 +40,6 @@ Public NotInheritable Class alteviaMN1302
     Private Shared Sub InitWH()
         Dim xDef As alteviaTaxDefinition = Nothing
         Dim vTable As alteviaTaxTable = Nothing
-        Dim vBracket As alteviaTaxBracket = Nothing
         Dim xDesc As alteviaTaxDescription = Nothing
         Dim xPickList As alteviaPickList = Nothing
         Dim xF As alteviaPrompt = Nothing
@@ -60,22 +59,22 @@ Public NotInheritable Class alteviaMN1302
         ' 0.0705 = 5208.38. If a floor or rate changes, the base amounts above it must be
         ' recomputed. Read as base plus rate on the excess, 30000 taxable gives 1298.45 + 3530
         ' × 0.0705 = 1547.32.
-        vBracket = vTable.Add(152200, 10724.58, 0.0985)
-        vBracket = vTable.Add(81930, 5208.38, 0.0785)
-        vBracket = vTable.Add(26470, 1298.45, 0.0705)
-        vBracket = vTable.Add(2200, 0, 0.0535)
+        vTable.Add(152200, 10724.58, 0.0985)
+        vTable.Add(81930, 5208.38, 0.0785)
+        vTable.Add(26470, 1298.45, 0.0705)
+        vTable.Add(2200, 0, 0.0535)
         ' The zero floor with zero rate and zero base means amounts up to 2200 carry no tax.
-        vBracket = vTable.Add(0, 0, 0)
+        vTable.Add(0, 0, 0)
         ' Married
         vTable = xDef.TaxTables.Add("M")
         ' The married bases follow the same running total: (41730 - 6250) × 0.0535 = 1898.18
         ' and 1898.18 + (147210 - 41730) × 0.0705 = 9334.52.
-        vBracket = vTable.Add(256250, 17894.16, 0.0985)
-        vBracket = vTable.Add(147210, 9334.52, 0.0785)
-        vBracket = vTable.Add(41730, 1898.18, 0.0705)
-        vBracket = vTable.Add(6250, 0, 0.0535)
+        vTable.Add(256250, 17894.16, 0.0985)
+        vTable.Add(147210, 9334.52, 0.0785)
+        vTable.Add(41730, 1898.18, 0.0705)
+        vTable.Add(6250, 0, 0.0535)
         ' Amounts up to 6250 fall in this zero bracket.
-        vBracket = vTable.Add(0, 0, 0)
+        vTable.Add(0, 0, 0)
 
         xDesc = New alteviaTaxDescription
         xDesc.ExcludeCode = pbExclude.Std
@@ -211,7 +210,6 @@ Public NotInheritable Class alteviaMN1303
     Private Shared Sub InitWH()
         Dim xDef As alteviaTaxDefinition = Nothing
         Dim vTable As alteviaTaxTable = Nothing
-        Dim vBracket As alteviaTaxBracket = Nothing
 
         Dim xDesc As alteviaTaxDescription = Nothing
         Dim xPickList As alteviaPickList = Nothing
@@ -233,18 +231,18 @@ Public NotInheritable Class alteviaMN1303
 
         ' Single
         vTable = xDef.TaxTables.Add("S")
-        vBracket = vTable.Add(152200, 10724.58, 0.0985)
-        vBracket = vTable.Add(81930, 5208.38, 0.0785)
-        vBracket = vTable.Add(26470, 1298.45, 0.0705)
-        vBracket = vTable.Add(2200, 0, 0.0535)
-        vBracket = vTable.Add(0, 0, 0)
+        vTable.Add(152200, 10724.58, 0.0985)
+        vTable.Add(81930, 5208.38, 0.0785)
+        vTable.Add(26470, 1298.45, 0.0705)
+        vTable.Add(2200, 0, 0.0535)
+        vTable.Add(0, 0, 0)
         ' Married
         vTable = xDef.TaxTables.Add("M")
-        vBracket = vTable.Add(256250, 17894.16, 0.0985)
-        vBracket = vTable.Add(147210, 9334.52, 0.0785)
-        vBracket = vTable.Add(41730, 1898.18, 0.0705)
-        vBracket = vTable.Add(6250, 0, 0.0535)
-        vBracket = vTable.Add(0, 0, 0)
+        vTable.Add(256250, 17894.16, 0.0985)
+        vTable.Add(147210, 9334.52, 0.0785)
+        vTable.Add(41730, 1898.18, 0.0705)
+        vTable.Add(6250, 0, 0.0535)
+        vTable.Add(0, 0, 0)
 
         xDesc = New alteviaTaxDescription
         xDesc.ExcludeCode = pbExclude.Std
